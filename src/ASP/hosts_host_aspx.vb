@@ -14,6 +14,7 @@ Namespace ASP
     ''' </summary>
     Public Class hosts_host_aspx
         Inherits Global.hosts_host
+        Implements System.Web.SessionState.IRequiresSessionState
 
         ''' <summary>
         ''' Shared across all instances, so the work in the constructor runs once per type, not once
