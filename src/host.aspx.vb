@@ -1288,7 +1288,7 @@ Partial Class hosts_host
             selectedValue = RadGrid1.PageSize
         End If
 
-        Passwordstate.GridSetting.SaveGridSettings("HostFolderDocuments", Session("ScreenResolution"), RadGrid1, CInt(selectedValue))
+        Passwordstate.GridSetting.SaveGridSettings("HostDocuments", Session("ScreenResolution"), RadGrid1, CInt(selectedValue))
 
         RadGrid1.CurrentPageIndex = 0
         RadGrid1.Rebind()
@@ -1312,7 +1312,7 @@ Partial Class hosts_host
             selectedValue = RadGrid2.PageSize
         End If
 
-        Passwordstate.GridSetting.SaveGridSettings("HostFolderExternalLinks", Session("ScreenResolution"), RadGrid2, CInt(selectedValue))
+        Passwordstate.GridSetting.SaveGridSettings("HostExternalLinks", Session("ScreenResolution"), RadGrid2, CInt(selectedValue))
 
         RadGrid2.CurrentPageIndex = 0
         RadGrid2.Rebind()
