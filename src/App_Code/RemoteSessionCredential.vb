@@ -6,7 +6,8 @@ Namespace Passwordstate
     ''' The credentials a host's remote sessions can authenticate with, limited to the password lists the
     ''' signed-in user has access to. Each row carries the host's connection details and the LaunchURL
     ''' that starts the session: a query string for the web session gateway, else a URL for the
-    ''' workstation's session launcher.
+    ''' workstation's session launcher. With IncludePassword it carries the password too, AES encrypted,
+    ''' so that the session signs in by itself.
     ''' </summary>
     Public Class RemoteSessionCredential
 
@@ -37,7 +38,7 @@ Namespace Passwordstate
             Dim objDataTable As DataTable = QueryTable(strSQL, values)
             objDataTable.Columns.Add("LaunchURL")
             For Each row As DataRow In objDataTable.Rows
-                Dim parameters As String = "HostName=" & HttpUtility.UrlEncode(row("HostName").ToString()) & "&UserName=" & HttpUtility.UrlEncode(row("UserName").ToString()) & If(IncludePassword, "&Password=" & HttpUtility.UrlEncode(row("Password").ToString()), "")
+                Dim parameters As String = "HostName=" & HttpUtility.UrlEncode(row("HostName").ToString()) & "&UserName=" & HttpUtility.UrlEncode(row("UserName").ToString()) & If(IncludePassword, "&Password=" & Crypto.ToHexString(Crypto.AES_Encrypt(row("Password").ToString())), "")
                 If SQLSession Then
                     row("LaunchURL") = "sql://" & row("HostName").ToString() & If(row("SQLInstanceName").ToString() <> "", "\" & row("SQLInstanceName").ToString(), "") & If(row("DatabasePortNumber").ToString() <> "", "," & row("DatabasePortNumber").ToString(), "") & "/?" & parameters
                 ElseIf WebSession Then
