@@ -5,7 +5,7 @@ Namespace Passwordstate
     ''' <summary>
     ''' The credentials a host's remote sessions can authenticate with, limited to the password lists the
     ''' signed-in user has access to. Each row carries the host's connection details and the LaunchURL
-    ''' that starts the session: a query string for the web session gateway, else a URL for the
+    ''' that starts the session: a query string for the web session gateway (RDP and SSH), else a URL for the
     ''' workstation's session launcher. With IncludePassword it carries the password too, AES encrypted,
     ''' so that the session signs in by itself.
     ''' </summary>
@@ -41,7 +41,7 @@ Namespace Passwordstate
                 Dim parameters As String = "HostName=" & HttpUtility.UrlEncode(row("HostName").ToString()) & "&UserName=" & HttpUtility.UrlEncode(row("UserName").ToString()) & If(IncludePassword, "&Password=" & Crypto.ToHexString(Crypto.AES_Encrypt(row("Password").ToString())), "")
                 If SQLSession Then
                     row("LaunchURL") = "sql://" & row("HostName").ToString() & If(row("SQLInstanceName").ToString() <> "", "\" & row("SQLInstanceName").ToString(), "") & If(row("DatabasePortNumber").ToString() <> "", "," & row("DatabasePortNumber").ToString(), "") & "/?" & parameters
-                ElseIf WebSession Then
+                ElseIf WebSession And (row("RemoteConnectionType").ToString() = "RDP" Or row("RemoteConnectionType").ToString() = "SSH") Then
                     row("LaunchURL") = parameters & "&Port=" & row("RemoteConnectionPortNumber").ToString() & "&Parameters=" & HttpUtility.UrlEncode(row("RemoteConnectionParameters").ToString())
                 Else
                     row("LaunchURL") = row("RemoteConnectionType").ToString().ToLowerInvariant() & "://" & row("HostName").ToString() & If(row("RemoteConnectionPortNumber").ToString() <> "", ":" & row("RemoteConnectionPortNumber").ToString(), "") & "/?" & parameters & "&Parameters=" & HttpUtility.UrlEncode(row("RemoteConnectionParameters").ToString())
