@@ -32,7 +32,7 @@ Public Class SiteFixture
         info.EnvironmentVariables("HOST_DB") = DatabaseFile
         Server = Process.Start(info)
         Using client As New HttpClient()
-            For attempt As Integer = 1 To 300
+            For attempt As Integer = 1 To 600
                 Try
                     If client.GetAsync(BaseUrl & "/signin.axd").Result.IsSuccessStatusCode Then Exit For
                 Catch ex As AggregateException
