@@ -6,8 +6,8 @@ Namespace Passwordstate
     ''' The credentials a host's remote sessions can authenticate with, limited to the password lists the
     ''' signed-in user has access to. Each row carries the host's connection details and the LaunchURL
     ''' that starts the session: a query string for the web session gateway (RDP and SSH), else a URL for the
-    ''' workstation's session launcher. With IncludePassword it carries the password too, AES encrypted,
-    ''' so that the session signs in by itself.
+    ''' workstation's session launcher, whose host for SQL sessions is server\instance,port, percent-encoded.
+    ''' With IncludePassword it carries the password too, AES encrypted, so that the session signs in by itself.
     ''' </summary>
     Public Class RemoteSessionCredential
 
@@ -40,7 +40,7 @@ Namespace Passwordstate
             For Each row As DataRow In objDataTable.Rows
                 Dim parameters As String = "HostName=" & HttpUtility.UrlEncode(row("HostName").ToString()) & "&UserName=" & HttpUtility.UrlEncode(row("UserName").ToString()) & If(IncludePassword, "&Password=" & Crypto.ToHexString(Crypto.AES_Encrypt(row("Password").ToString())), "")
                 If SQLSession Then
-                    row("LaunchURL") = "sql://" & row("HostName").ToString() & If(row("SQLInstanceName").ToString() <> "", "\" & row("SQLInstanceName").ToString(), "") & If(row("DatabasePortNumber").ToString() <> "", "," & row("DatabasePortNumber").ToString(), "") & "/?" & parameters
+                    row("LaunchURL") = "sql://" & Uri.EscapeDataString(row("HostName").ToString() & If(row("SQLInstanceName").ToString() <> "", "\" & row("SQLInstanceName").ToString(), "") & If(row("DatabasePortNumber").ToString() <> "", "," & row("DatabasePortNumber").ToString(), "")) & "/?" & parameters
                 ElseIf WebSession And (row("RemoteConnectionType").ToString() = "RDP" Or row("RemoteConnectionType").ToString() = "SSH") Then
                     row("LaunchURL") = parameters & "&Port=" & row("RemoteConnectionPortNumber").ToString() & "&Parameters=" & HttpUtility.UrlEncode(row("RemoteConnectionParameters").ToString())
                 Else

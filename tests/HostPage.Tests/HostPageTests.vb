@@ -200,7 +200,10 @@ Public Class HostPageTests
         Assert.StartsWith("myError(", browser.StartupScript)
 
         browser.PostBack(SQLCredentials, "", SQLCredentials, "1").PostBack("RemoteSessionsDock$RemoteSessionSQLButton", "")
-        Assert.StartsWith("openConnection('sql://host" & hostID & "\\SQLEXPRESS,1433/?HostName=host" & hostID & "&UserName=sa');", browser.StartupScript)
+        Dim url As String = Text.RegularExpressions.Regex.Match(browser.StartupScript, "^openConnection\('(.*?)'\);").Groups(1).Value
+        Assert.Equal("sql://host" & hostID & "%5CSQLEXPRESS%2C1433/?HostName=host" & hostID & "&UserName=sa", url)
+        ' A browser takes it as a URL: its host holds none of the URL standard's forbidden host code points.
+        Assert.Matches("^sql://[^\x00-\x20#/:<>?@[\\\]^|]+/\?", url)
         Assert.Equal(1, Audits(hostID, "Remote Session Connection"))
     End Sub
 
