@@ -135,8 +135,6 @@ Namespace Telerik.Web.UI
                     writer.AddAttribute(HtmlTextWriterAttribute.Src, ResolveUrl(item.ImageUrl))
                     writer.AddAttribute(HtmlTextWriterAttribute.Alt, "")
                     writer.AddAttribute(HtmlTextWriterAttribute.Class, "rmLeftImage")
-                    writer.AddStyleAttribute("min-width", "16px")
-                    writer.AddStyleAttribute("min-height", "16px")
                     writer.RenderBeginTag(HtmlTextWriterTag.Img)
                     writer.RenderEndTag()
                 End If

@@ -251,6 +251,20 @@ Public Class HostPageTests
     End Sub
 
     <Fact>
+    Public Sub EveryImageThePageDrawsIsServed()
+        Dim hostID As Integer = Site.AddHost()
+        Site.AddDocuments(hostID, 1)
+        Dim browser As Browser = New Browser("tester").Open(hostID)
+        Dim images As String() = Text.RegularExpressions.Regex.Matches(browser.Page, "src=""(/images/[^""]+)""").Cast(Of Text.RegularExpressions.Match)().Select(Function(m) m.Groups(1).Value).Distinct().ToArray()
+
+        Assert.Contains("/images/action3.png", images)
+        For Each image As String In images
+            browser.Get(image)
+            Assert.Equal("image/png", browser.Response.Content.Headers.ContentType.MediaType)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub DownloadingADocumentReturnsItsContentAndAuditsTheView()
         Dim hostID As Integer = Site.AddHost()
         Site.AddDocuments(hostID, 2)
