@@ -244,26 +244,28 @@ Partial Class hosts_host
         Dim myReader2 As System.Data.OleDb.OleDbDataReader
 
         objConnection2 = New System.Data.OleDb.OleDbConnection("Provider=SQLNCLI11;" & ConfigurationManager.ConnectionStrings("PasswordstateConnectionString").ConnectionString)
-        objConnection2.Open()
+        Using objConnection2
+            objConnection2.Open()
 
-        strSQL2 = "SELECT COUNT(*) AS TotalSessions FROM [Auditing] " _
-                + "WHERE (Activity = 'Remote Session Connection') AND (HostID = ?)"
+            strSQL2 = "SELECT COUNT(*) AS TotalSessions FROM [Auditing] " _
+                    + "WHERE (Activity = 'Remote Session Connection') AND (HostID = ?)"
 
-        SqlCmd2 = New System.Data.OleDb.OleDbCommand(strSQL2, objConnection2)
-        SqlCmd2.Parameters.AddWithValue("HostID", CStr(Session("HostID")) & "")
-        myReader2 = SqlCmd2.ExecuteReader()
+            SqlCmd2 = New System.Data.OleDb.OleDbCommand(strSQL2, objConnection2)
+            SqlCmd2.Parameters.AddWithValue("HostID", CStr(Session("HostID")) & "")
+            myReader2 = SqlCmd2.ExecuteReader()
 
-        If myReader2.HasRows Then
-            Do While myReader2.Read()
-                TotalSessions.Text = myReader2.Item("TotalSessions")
-            Loop
-        Else
-            TotalSessions.Text = "0"
-        End If
+            If myReader2.HasRows Then
+                Do While myReader2.Read()
+                    TotalSessions.Text = myReader2.Item("TotalSessions")
+                Loop
+            Else
+                TotalSessions.Text = "0"
+            End If
 
-        myReader2.Dispose()
-        SqlCmd2.Dispose()
-        objConnection2.Dispose()
+            myReader2.Dispose()
+            SqlCmd2.Dispose()
+            objConnection2.Dispose()
+        End Using
 
     End Sub
 
@@ -799,7 +801,7 @@ Partial Class hosts_host
                     If r("VirtualMachineType").ToString() = "" Then
                         VirtualMachineType.Text = "Not Applicable"
                     Else
-                        VirtualMachineType.Text = r("VirtualMachineType")
+                        VirtualMachineType.Text = Web.HttpUtility.HtmlEncode(r("VirtualMachineType").ToString())
                     End If
 
                 End If
@@ -950,7 +952,7 @@ Partial Class hosts_host
         Loop
     End Sub
 
-    Private Sub RadGrid2_Init(sender As Object, e As System.EventArgs) Handles RadGrid1.Init
+    Private Sub RadGrid2_Init(sender As Object, e As System.EventArgs) Handles RadGrid2.Init
         ' Hide the Radio buttons at the top of the Filtering menu, if the filtering menu is enabled
         Dim filterMenu As GridFilterMenu = RadGrid2.FilterMenu
         Dim i As Integer = 0
@@ -1241,11 +1243,12 @@ Partial Class hosts_host
 
                 Dim tempMimeType As String = MimeMapping.GetMimeMapping(r("DocumentName").ToString())
 
-                If tempMimeType <> "" Then
+                ' HTML, SVG and XML documents would run their script on this site: they are downloaded, not shown
+                If tempMimeType <> "" And Not tempMimeType.Contains("html") And Not tempMimeType.Contains("xml") Then
                     Response.ContentType = tempMimeType
-                    Response.AppendHeader("Content-Disposition", "inline; filename=" & """" + r("DocumentName") + """")
+                    Response.AppendHeader("Content-Disposition", "inline; filename*=UTF-8''" & Uri.EscapeDataString(r("DocumentName").ToString()))
                 Else
-                    Response.AppendHeader("Content-Disposition", "attachment; filename=" & """" + r("DocumentName") + """")
+                    Response.AppendHeader("Content-Disposition", "attachment; filename*=UTF-8''" & Uri.EscapeDataString(r("DocumentName").ToString()))
                 End If
 
                 Response.BinaryWrite(System.Text.Encoding.Default.GetBytes(r("DocumentContent")))
@@ -1589,7 +1592,7 @@ Partial Class hosts_host
         End If
         objDataTable.Dispose()
 
-        Dim parameters As String = "HostID=" & HostID & "&HostName=" & HttpContext.Current.Server.UrlEncode(Hostname) & "&RemoteConnectionType=" & RemoteConnectionType & "&RemoteConnectionPortNumber=" & RemoteConnectionPortNumber & "&RemoteConnectionParameters=" & RemoteConnectionParameters & "&Title=" & HttpContext.Current.Server.UrlEncode(Title)
+        Dim parameters As String = "HostID=" & HostID & "&HostName=" & HttpContext.Current.Server.UrlEncode(Hostname) & "&RemoteConnectionType=" & RemoteConnectionType & "&RemoteConnectionPortNumber=" & RemoteConnectionPortNumber & "&RemoteConnectionParameters=" & HttpContext.Current.Server.UrlEncode(RemoteConnectionParameters) & "&Title=" & HttpContext.Current.Server.UrlEncode(Title)
 
         Dim ClientEventCode As String = "OpenManualRemoteSession('" & HttpUtility.JavaScriptStringEncode(parameters) & "');"
         ScriptManager.RegisterStartupScript(Me, Me.GetType(), "OpenWindow", ClientEventCode.ToString(), True)
@@ -1641,7 +1644,7 @@ Partial Class hosts_host
         End If
         objDataTable.Dispose()
 
-        Dim parameters As String = "HostID=" & HostID & "&HostName=" & HttpContext.Current.Server.UrlEncode(Hostname) & "&RemoteConnectionType=" & RemoteConnectionType & "&RemoteConnectionPortNumber=" & RemoteConnectionPortNumber & "&RemoteConnectionParameters=" & RemoteConnectionParameters & "&Title=" & HttpContext.Current.Server.UrlEncode(Title)
+        Dim parameters As String = "HostID=" & HostID & "&HostName=" & HttpContext.Current.Server.UrlEncode(Hostname) & "&RemoteConnectionType=" & RemoteConnectionType & "&RemoteConnectionPortNumber=" & RemoteConnectionPortNumber & "&RemoteConnectionParameters=" & HttpContext.Current.Server.UrlEncode(RemoteConnectionParameters) & "&Title=" & HttpContext.Current.Server.UrlEncode(Title)
 
         Dim ClientEventCode As String = "OpenManualRemoteSessionSQL('" & HttpUtility.JavaScriptStringEncode(parameters) & "');"
         ScriptManager.RegisterStartupScript(Me, Me.GetType(), "OpenWindow", ClientEventCode.ToString(), True)

@@ -47,6 +47,10 @@ Public Class HostPageTests
         Assert.Contains("<b>Nightly</b> backup", tooltip)
         Assert.DoesNotContain("<script", tooltip)
         Assert.Contains("class=""multiple""", browser.Tag("HostPropertiessDock_d_clip_button"))
+
+        Site.Sql("UPDATE [Hosts] SET VirtualMachine = ?, VirtualMachineType = 'Hyper-V <Gen 2>' WHERE HostID = ?", True, hostID)
+        browser = New Browser("tester").Open(hostID)
+        Assert.Equal("Hyper-V <Gen 2>", browser.Text("HostPropertiessDock_VirtualMachineType"))
     End Sub
 
     <Fact>
@@ -274,8 +278,16 @@ Public Class HostPageTests
         Assert.StartsWith("initiateDownloadDocument();", browser.StartupScript)
         browser.PostBack("DownloadDocumentButton", "")
         Assert.Equal("content 2", browser.Response.Content.ReadAsStringAsync().Result)
-        Assert.Equal("inline; filename=""doc02.txt""", browser.Response.Content.Headers.ContentDisposition.ToString())
+        Assert.Equal("inline; filename*=UTF-8''doc02.txt", browser.Response.Content.Headers.ContentDisposition.ToString())
         Assert.Equal(1, Audits(hostID, "Document Viewed"))
+
+        ' a web page is downloaded, not run on the site, and its name keeps its quotes
+        Site.Sql("INSERT INTO [HostDocuments] (HostID, DocumentName, DocumentContent) VALUES (?, 'release ""final"".html', ?)", hostID, Text.Encoding.UTF8.GetBytes("<h1>Release</h1>"))
+        browser = New Browser("tester").Open(hostID)
+        browser.PostBack("DocumentsDock$RadGrid1$i2$RadMenu1", "0:1")
+        browser.PostBack("DownloadDocumentButton", "")
+        Assert.Equal("attachment", browser.Response.Content.Headers.ContentDisposition.DispositionType)
+        Assert.Equal("release ""final"".html", browser.Response.Content.Headers.ContentDisposition.FileNameStar)
     End Sub
 
     <Fact>
