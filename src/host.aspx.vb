@@ -275,11 +275,9 @@ Partial Class hosts_host
         Dim objPasswordListItem As Telerik.Web.UI.RadComboBoxItem
         Dim tempDescription As String
         Dim Counter As Integer
-        Dim GridItem2 As Integer
         Dim GridItemCount As Integer
         Dim objDataTable As New DataTable
 
-        GridItem2 = 0
         Counter = 0
 
         objDataTable = Passwordstate.RemoteSessionCredential.QueryRemoteSessionCredentialsForHost(Session("HostID"), Session("WebSessions"), False, "")
@@ -401,11 +399,9 @@ Partial Class hosts_host
         Dim objPasswordListItem As Telerik.Web.UI.RadComboBoxItem
         Dim tempDescription As String
         Dim Counter As Integer
-        Dim GridItem2 As Integer
         Dim GridItemCount As Integer
         Dim objDataTable As New DataTable
 
-        GridItem2 = 0
         Counter = 0
 
         objDataTable = Passwordstate.RemoteSessionCredential.QueryLocalAccountCredentialsForHost(Session("HostID"), Session("WebSessions"), False, "", False)
@@ -518,11 +514,9 @@ Partial Class hosts_host
         Dim objPasswordListItem As Telerik.Web.UI.RadComboBoxItem
         Dim tempDescription As String
         Dim Counter As Integer
-        Dim GridItem2 As Integer
         Dim GridItemCount As Integer
         Dim objDataTable As New DataTable
 
-        GridItem2 = 0
         Counter = 0
 
         objDataTable = Passwordstate.RemoteSessionCredential.QueryRemoteSessionCredentialsForSQLServerHost(Session("HostID"), "")
@@ -628,11 +622,9 @@ Partial Class hosts_host
         Dim objPasswordListItem As Telerik.Web.UI.RadComboBoxItem
         Dim tempDescription As String
         Dim Counter As Integer
-        Dim GridItem2 As Integer
         Dim GridItemCount As Integer
         Dim objDataTable As New DataTable
 
-        GridItem2 = 0
         Counter = 0
 
         objDataTable = Passwordstate.RemoteSessionCredential.QueryLocalAccountCredentialsForHost(Session("HostID"), False, False, "", True)
@@ -755,14 +747,14 @@ Partial Class hosts_host
                 OperatingSystem.Text = Web.HttpUtility.HtmlEncode(r("OperatingSystem").ToString())
                 RemoteConnectionType.Text = Web.HttpUtility.HtmlEncode(r("RemoteConnectionType").ToString())
 
-                Dim temp As String = Web.HttpUtility.HtmlEncode(r("RemoteConnectionType").ToString())
+                Dim tempConnectionTypeLabel As String = Web.HttpUtility.HtmlEncode(r("RemoteConnectionType").ToString())
                 If CBool(r("SQLServer").ToString()) = True Then
-                    temp += ", SQL Sessions"
+                    tempConnectionTypeLabel += ", SQL Sessions"
                 Else
-                    temp += " Session"
+                    tempConnectionTypeLabel += " Session"
                 End If
 
-                RemoteConnectionTypeLabel.Text = temp
+                RemoteConnectionTypeLabel.Text = tempConnectionTypeLabel
 
                 If Not r("Notes").ToString = "" Then
                     Dim sanitizer As New Ganss.XSS.HtmlSanitizer()
@@ -773,8 +765,7 @@ Partial Class hosts_host
                     NotesImage.Visible = False
                 End If
 
-                Dim temp2 As String = r("RemoteConnectionType").ToString()
-                Select Case temp2
+                Select Case r("RemoteConnectionType").ToString()
                     Case "RDP"
                         LaunchImage.Src = "/images/rsl_rdp.png"
 
@@ -806,17 +797,17 @@ Partial Class hosts_host
 
                 End If
 
-                Dim temp3 As String = ""
+                Dim tempDatabaseServer As String = ""
 
-                If r("SQLServer").ToString() = "True" Then temp3 += "SQL Server, "
-                If r("MySQLServer").ToString() = "True" Then temp3 += "My SQLServer, "
-                If r("OracleServer").ToString() = "True" Then temp3 += "Oracle Server, "
+                If r("SQLServer").ToString() = "True" Then tempDatabaseServer += "SQL Server, "
+                If r("MySQLServer").ToString() = "True" Then tempDatabaseServer += "My SQLServer, "
+                If r("OracleServer").ToString() = "True" Then tempDatabaseServer += "Oracle Server, "
 
 
-                If temp3 = "" Then
-                    temp3 = "Not Applicable"
+                If tempDatabaseServer = "" Then
+                    tempDatabaseServer = "Not Applicable"
                 Else
-                    temp3 = Passwordstate.Common.TrimRightCharacters(temp3, 2)
+                    tempDatabaseServer = Passwordstate.Common.TrimRightCharacters(tempDatabaseServer, 2)
                 End If
 
 
@@ -827,9 +818,9 @@ Partial Class hosts_host
                 MACAddress.Text = Web.HttpUtility.HtmlEncode(r("MACAddress").ToString())
 
 
-                DatabaseServer.Text = temp3
+                DatabaseServer.Text = tempDatabaseServer
 
-                If Not temp3 = "Not Applicable" Then SQLInstanceName.Text = Web.HttpUtility.HtmlEncode(r("SQLInstanceName").ToString())
+                If Not tempDatabaseServer = "Not Applicable" Then SQLInstanceName.Text = Web.HttpUtility.HtmlEncode(r("SQLInstanceName").ToString())
 
             Next
         End If
@@ -1212,7 +1203,6 @@ Partial Class hosts_host
         Dim tempArray() As String = parameters.Split(ChrW(191))
         Dim filterStartClientEvent As String
 
-        Dim documentName As String = tempArray(0)
         Session("DocumentID") = tempArray(0)
         Session("DocumentType") = "Folder"
 
@@ -1383,14 +1373,7 @@ Partial Class hosts_host
 
     Public Sub LaunchRemoteSession(ByVal HostID As String, ByVal PasswordID As String)
         Dim HostName As String = ""
-        Dim HostType As String = ""
-        Dim OperatingSystem As String = ""
-        Dim ConnectionParameters As String
         Dim RemoteConnectionType As String = ""
-        Dim RemoteConnectionPortNumber As String = ""
-        Dim RemoteConnectionParameters As String = ""
-        Dim LaunchURLbase As String
-        Dim counter As Integer = 0
         Dim LaunchURL As String = ""
 
         If Credentials.SelectedValue = "0" Then
@@ -1407,16 +1390,10 @@ Partial Class hosts_host
                 objDataTable = Passwordstate.RemoteSessionCredential.QueryLocalAccountCredentialsForHost(HostID, Session("WebSessions"), True, PasswordID, False)
             End If
 
-            counter = objDataTable.Rows.Count()
-
             For Each r As DataRow In objDataTable.Rows
                 HostID = Session("HostID")
                 HostName = r("HostName").ToString()
-                HostType = r("HostType").ToString()
-                OperatingSystem = r("OperatingSystem").ToString()
                 RemoteConnectionType = r("RemoteConnectionType").ToString()
-                RemoteConnectionPortNumber = r("RemoteConnectionPortNumber").ToString()
-                RemoteConnectionParameters = r("RemoteConnectionParameters").ToString()
                 LaunchURL = r("LaunchURL").ToString()
 
                 Dim Description As String = ""
@@ -1483,14 +1460,6 @@ Partial Class hosts_host
 
     Public Sub LaunchSQLRemoteSession(ByVal HostID As String, ByVal PasswordID As String)
         Dim HostName As String = ""
-        Dim HostType As String = ""
-        Dim OperatingSystem As String = ""
-        Dim ConnectionParameters As String
-        Dim RemoteConnectionType As String = ""
-        Dim RemoteConnectionPortNumber As String = ""
-        Dim RemoteConnectionParameters As String = ""
-        Dim LaunchURLbase As String
-        Dim counter As Integer = 0
         Dim LaunchURL As String = ""
 
         If SQLCredentials.SelectedValue = "0" Then
@@ -1507,16 +1476,9 @@ Partial Class hosts_host
                 objDataTable = Passwordstate.RemoteSessionCredential.QueryLocalAccountCredentialsForHost(HostID, False, False, PasswordID, True)
             End If
 
-            counter = objDataTable.Rows.Count()
-
             For Each r As DataRow In objDataTable.Rows
                 HostID = Session("HostID")
                 HostName = r("HostName").ToString()
-                HostType = r("HostType").ToString()
-                OperatingSystem = r("OperatingSystem").ToString()
-                RemoteConnectionType = r("RemoteConnectionType").ToString()
-                RemoteConnectionPortNumber = r("RemoteConnectionPortNumber").ToString()
-                RemoteConnectionParameters = r("RemoteConnectionParameters").ToString()
                 LaunchURL = r("LaunchURL").ToString()
 
                 Dim Description As String = ""
@@ -1565,8 +1527,6 @@ Partial Class hosts_host
         Dim HostID As String = Session("HostID")
         Dim Hostname As String = ""
         Dim Title As String = ""
-        Dim HostType As String = ""
-        Dim OperatingSystem As String = ""
         Dim RemoteConnectionType As String = ""
         Dim RemoteConnectionPortNumber As String = ""
         Dim RemoteConnectionParameters As String = ""
@@ -1583,8 +1543,6 @@ Partial Class hosts_host
                 HostID = Session("HostID")
                 Hostname = r("HostName").ToString()
                 Title = r("Title").ToString()
-                HostType = r("HostType").ToString()
-                OperatingSystem = r("OperatingSystem").ToString()
                 RemoteConnectionType = r("RemoteConnectionType").ToString()
                 RemoteConnectionPortNumber = r("RemoteConnectionPortNumber").ToString()
                 RemoteConnectionParameters = r("RemoteConnectionParameters").ToString()
@@ -1603,12 +1561,9 @@ Partial Class hosts_host
 
         Dim HostID As String = Session("HostID")
         Dim Hostname As String = ""
-        Dim HostType As String = ""
-        Dim OperatingSystem As String = ""
         Dim RemoteConnectionType As String = ""
         Dim RemoteConnectionPortNumber As String = ""
         Dim RemoteConnectionParameters As String = ""
-        Dim SQLServer As Boolean = False
         Dim SQLInstanceName As String = ""
         Dim DatabasePortNumber As String = ""
         Dim Title As String = ""
@@ -1625,12 +1580,9 @@ Partial Class hosts_host
                 HostID = Session("HostID")
                 Hostname = r("HostName").ToString()
                 Title = r("Title").ToString()
-                HostType = r("HostType").ToString()
-                OperatingSystem = r("OperatingSystem").ToString()
                 RemoteConnectionType = r("RemoteConnectionType").ToString()
                 RemoteConnectionPortNumber = r("RemoteConnectionPortNumber").ToString()
                 RemoteConnectionParameters = r("RemoteConnectionParameters").ToString()
-                SQLServer = CBool(r("SQLServer"))
                 SQLInstanceName = r("SQLInstanceName").ToString()
                 DatabasePortNumber = r("DatabasePortNumber").ToString()
 
