@@ -2324,8 +2324,7 @@ Namespace ASP
             Dim __ctrl30 As Label
             Dim __ctrl31 As Label
             Dim __ctrl32 As Label
-            Dim __ctrl33 As Label
-            Dim __ctrl34 As LinkButton
+            Dim __ctrl33 As LinkButton
             Dim __parser As IParserAccessor = CType(__ctrl, IParserAccessor)
             ' Each slice is the static markup between two labels. The chain runs 17842+1051=18893
             ' and on to 30441+799=31240, where ExternalLinks_Div's first slice starts.
@@ -2426,8 +2425,8 @@ Namespace ASP
             __ctrl32 = Me.__BuildControlRemoteConnectionPortNumber()
             __parser.AddParsedSubObject(__ctrl32)
             __parser.AddParsedSubObject(Me.CreateResourceBasedLiteralControl(30441, 799, True))
-            __ctrl34 = Me.__BuildControlEditHostButton()
-            __parser.AddParsedSubObject(__ctrl34)
+            __ctrl33 = Me.__BuildControlEditHostButton()
+            __parser.AddParsedSubObject(__ctrl33)
             __parser.AddParsedSubObject(New LiteralControl(vbCrLf & "                                                </div>" & vbCrLf & "                                            "))
             Return __ctrl
         End Function
