@@ -22,7 +22,7 @@ Public Class HostPageTests
         Return CLng(Site.Scalar("SELECT COUNT(*) FROM [Auditing] WHERE HostID = ? AND Activity = ?", hostID, activity))
     End Function
 
-    ' Job 1: open a host
+    ' Open a host
 
     <Fact>
     Public Sub OpeningAHostShowsItsDetailsSanitisedNotesAndTotalSessions()
@@ -71,7 +71,7 @@ Public Class HostPageTests
         Assert.Equal("host" & hostID & " (Test Host)", browser.Text("TitleLabel"))
     End Sub
 
-    ' Job 2: linked credentials
+    ' Linked credentials
 
     <Fact>
     Public Sub SeveralLinkedCredentialsGetAChooseFirstEntryAndOnlyPermittedListsShow()
@@ -117,7 +117,7 @@ Public Class HostPageTests
         Assert.Equal("", browser.Tag("RemoteSessionsDock_RemoteSessionSQLButton"))
     End Sub
 
-    ' Job 3: choose a credential
+    ' Choose a credential
 
     <Fact>
     Public Sub ChoosingACredentialSetsTheListWidthAndItsIcon()
@@ -138,7 +138,7 @@ Public Class HostPageTests
         Assert.Contains("/images/bullet_key.png", browser.Tag("RemoteSessionsDock_SQLCredentialsNodeImage"))
     End Sub
 
-    ' Job 4: Auto Launch
+    ' Auto Launch
 
     <Fact>
     Public Sub AutoLaunchAuditsAndHandsTheLaunchUrlToTheWorkstation()
@@ -191,7 +191,7 @@ Public Class HostPageTests
         Assert.StartsWith("openConnection('vnc://", browser.StartupScript)
     End Sub
 
-    ' Job 5: Auto Launch SQL
+    ' Auto Launch SQL
 
     <Fact>
     Public Sub AutoLaunchSQLAuditsAndHandsTheSQLLaunchUrlOn()
@@ -211,7 +211,7 @@ Public Class HostPageTests
         Assert.Equal(1, Audits(hostID, "Remote Session Connection"))
     End Sub
 
-    ' Job 6: Manual Launch
+    ' Manual Launch
 
     <Fact>
     Public Sub ManualLaunchesHandTheHostsParametersToTheClient()
@@ -226,7 +226,7 @@ Public Class HostPageTests
         Assert.StartsWith("OpenManualRemoteSessionSQL('HostID=" & hostID & "&HostName=host" & hostID & "%5cSQLEXPRESS%2c1433&", browser.StartupScript)
     End Sub
 
-    ' Job 7: Edit Host Properties
+    ' Edit Host Properties
 
     <Fact>
     Public Sub EditHostPropertiesGoesToTheEditPage()
@@ -236,7 +236,7 @@ Public Class HostPageTests
         Assert.Equal("/hosts/hosts/edit.aspx?HostID=" & hostID & "&SiteID=0&NavFrom=HostScreen", browser.Location)
     End Sub
 
-    ' Job 8: documents grid
+    ' Documents grid
 
     <Fact>
     Public Sub TheDocumentsGridListsPagesAndSorts()
@@ -321,7 +321,7 @@ Public Class HostPageTests
         Assert.Equal("Terry Tester (tester) deleted the document 'doc01.txt' from the Host record 'host" & hostID & "'.", Site.Scalar("SELECT Description FROM [Auditing] WHERE HostID = ? AND Activity = 'Document Deleted'", hostID))
     End Sub
 
-    ' Job 9: external links grid
+    ' External links grid
 
     <Fact>
     Public Sub TheExternalLinksGridListsPagesSortsEditsAndDeletes()
@@ -345,7 +345,7 @@ Public Class HostPageTests
         Assert.DoesNotContain("link11", browser.Rows(LinksGrid))
     End Sub
 
-    ' Job 10: grid layouts
+    ' Grid layouts
 
     <Fact>
     Public Sub AGridLayoutIsSavedForTheUserAndLoadedOnTheNextVisit()
@@ -371,7 +371,7 @@ Public Class HostPageTests
         Assert.Equal(25, New Browser("planner").Open(hostID).Rows(DocumentsGrid).Length)
     End Sub
 
-    ' Job 11: refresh both grids
+    ' Refresh both grids
 
     <Fact>
     Public Sub TheAjaxManagersRequestRefreshesBothGrids()
@@ -386,7 +386,7 @@ Public Class HostPageTests
         Assert.Equal({"added link"}, browser.Rows(LinksGrid))
     End Sub
 
-    ' Job 12: restrictions
+    ' Restrictions
 
     <Fact>
     Public Sub TheExpiredRemoteSiteLicenceDisablesFeaturesOnRemoteSitesOnly()
